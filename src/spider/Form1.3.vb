@@ -1,0 +1,13 @@
+Imports System.ComponentModel
+
+Namespace spider
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+End Class
+End Namespace
