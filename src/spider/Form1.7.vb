@@ -22,8 +22,6 @@ Partial Public Class Form1
         INTERNET_RAS_INSTALLED = 16
     End Enum
 
-    Private Property sitemapcount() As Integer
-
     Public Sub createsitemaps()
 
         Dim hostext As String
