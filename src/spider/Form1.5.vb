@@ -111,6 +111,7 @@ Namespace spider
             Dim setObj As New Settings
             setObj.fullpath = projectsPath & pname & "\"
             Saver.Save(setObj, projectsPath & pname & "\" & pname & ".bin")
+            settings = setObj
             createsitemapfolder()
             creategooglesitemapfolder()
         End Sub
