@@ -211,7 +211,7 @@ Namespace spider
             If File.Exists(strpath & "1.html") Then
                 Dim ndx As Integer = 1
                 While File.Exists(strpath & ndx.ToString() & ".html")
-                    sitemapscombo.Items.Add(strpath & ndx.ToString() & ".html")
+                    sitemapscombo.Items.Add("sitemap" & ndx.ToString() & ".html")
                     ndx = ndx + 1
                     System.Windows.Forms.Application.DoEvents()
                 End While

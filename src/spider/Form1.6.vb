@@ -829,7 +829,7 @@ Partial Public Class Form1
         Dim ext As String
         header = creategoogleheader()
         body = ""
-        While cnt < urlsListView.Items.Count - 1
+        While cnt < urlsListView.Items.Count
             itm = urlsListView.Items.Item(cnt)
             curl = itm.SubItems.Item(1).Text.Trim
             If settings.allmimetypes = True Then
@@ -848,7 +848,7 @@ Partial Public Class Form1
             End If
 
             cnt += 1
-            If cnt >= urlsListView.Items.Count - 1 Then
+            If cnt >= urlsListView.Items.Count Then
                 Exit While
             End If
 
@@ -862,7 +862,10 @@ Partial Public Class Form1
         Dim sitemap As String = header & body & footer
         savesitemap(settings.fullpath.Trim() & "googlesitemap\sitemap.xml", sitemap, "utf-8")
         MsgBox("Done!")
-        System.Diagnostics.Process.Start(settings.fullpath & "googlesitemap")
+        Try
+            System.Diagnostics.Process.Start(settings.fullpath & "googlesitemap")
+        Catch ex As Exception
+        End Try
     End Sub
 
 

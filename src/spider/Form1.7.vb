@@ -83,7 +83,7 @@ Partial Public Class Form1
         tsitemapcount = sitenumber
 
 
-        While (i < urlsListView.Items.Count - 1)
+        While (i < urlsListView.Items.Count)
 
             MtextHeader = createheader(host, settings.header.Trim, snumber.ToString, sitenumber.ToString)
             mtext = ""
@@ -104,7 +104,7 @@ Partial Public Class Form1
 
                 End If
                 i = i + 1
-                If i >= urlsListView.Items.Count - 1 Then
+                If i >= urlsListView.Items.Count Then
                     Exit While
                 End If
 
@@ -130,7 +130,10 @@ Partial Public Class Form1
         Else
             MsgBox("Done!")
         End If
-        Process.Start(settings.fullpath + "sitemaps")
+        Try
+            Process.Start(settings.fullpath + "sitemaps")
+        Catch ex As Exception
+        End Try
 
 
         rselected = projectslist.SelectedItems(0).Index
