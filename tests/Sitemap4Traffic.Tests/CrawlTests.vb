@@ -1,0 +1,66 @@
+Imports System.IO
+Imports System.Threading
+Imports Sitemap4Traffic.spider
+Imports Xunit
+
+Public Class CrawlTests
+
+    Private Shared Sub Serve(ByVal site As TestSite)
+        site.Pages("/") = "<html><a href=""/page1.html"">1</a> <a href='page2.html'>2</a> <a href=""/missing.html"">x</a></html>"
+        site.Pages("/page1.html") = "<html><title>One</title><a href=""/"">home</a></html>"
+        site.Pages("/page2.html") = "<html><title>Two</title></html>"
+    End Sub
+
+    ''' <summary>
+    ''' Presses Start on the Crawle tab and pumps the window until it has shown count message
+    ''' boxes. Then it lets the crawler's threads, which write into the window, run out before
+    ''' the window is closed.
+    ''' </summary>
+    Private Shared Sub Crawl(ByVal ui As Ui, ByVal count As Integer, Optional ByVal duringCrawl As Action = Nothing)
+        ui.Form.MainTab.SelectedTab = ui.Form.CrawleTab
+        ui.ClickTool(ui.Form.ToolBar1, ui.Form.toolBarButtonStart)
+        If duringCrawl IsNot Nothing Then duringCrawl()
+        Dim watch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+        While ui.Shown.Count < count AndAlso watch.Elapsed.TotalSeconds < 120
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Thread.Sleep(6000)
+    End Sub
+
+    <Fact>
+    Public Sub CrawlSavesThePagesAndListsTheirUrls()
+        Using site As New TestSite(), ui As New Ui()
+            Serve(site)
+            ui.Seed(Sub(s) s.domainname = site.Root)
+            ui.Answer("Yes", "OK")
+            Crawl(ui, 2)
+
+            Assert.StartsWith(site.Root & " Project has -1 urls, The Crawler has found 4 urls.", ui.Shown(0))
+            Dim host As String = Path.Combine(Ui.Project("project1"), "127.0.0.1")
+            Assert.Equal(site.Pages("/"), File.ReadAllText(Path.Combine(host, "default.html")))
+            Assert.Equal(site.Pages("/page1.html"), File.ReadAllText(Path.Combine(host, "page1.html")))
+            Assert.Contains("1. " & site.Root & "page1.html", ui.Form.outBox.Text)
+            Dim errors = ui.Form.ErrorslistView.Items.Cast(Of ListViewItem)()
+            Assert.NotEmpty(errors)
+            Assert.All(errors, Sub(e) Assert.Equal({site.Root & "missing.html", "HTTP/1.1 404 Not Found"}, {e.SubItems(1).Text, e.SubItems(2).Text}))
+            Dim expected As String() = {site.Root, site.Root & "missing.html", site.Root & "page1.html", site.Root & "page2.html"}
+            Assert.Equal(expected, ui.Urls())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StopAsksToSaveAndNoKeepsTheSavedList()
+        Using site As New TestSite(), ui As New Ui()
+            Serve(site)
+            ui.Seed(Sub(s) s.domainname = site.Root, site.Root & "old.html")
+            ui.Answer("No")
+            Crawl(ui, 1, Sub() ui.ClickTool(ui.Form.ToolBar1, ui.Form.toolBarButtonStop))
+
+            Assert.Contains("The Crawler has found", ui.Shown.Single())
+            ui.ClickItem(ui.Form.projectslist, ui.Item(ui.Form.projectslist, "project1"))
+            Assert.Equal({site.Root & "old.html"}, ui.Urls())
+        End Using
+    End Sub
+
+End Class
