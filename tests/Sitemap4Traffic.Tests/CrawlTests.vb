@@ -18,6 +18,7 @@ Public Class CrawlTests
     ''' </summary>
     Private Shared Sub Crawl(ByVal ui As Ui, ByVal count As Integer, Optional ByVal duringCrawl As Action = Nothing)
         ui.Form.MainTab.SelectedTab = ui.Form.CrawleTab
+        ui.Form.Hide()
         ui.ClickTool(ui.Form.ToolBar1, ui.Form.toolBarButtonStart)
         If duringCrawl IsNot Nothing Then duringCrawl()
         Dim watch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
@@ -60,6 +61,83 @@ Public Class CrawlTests
             Assert.Contains("The Crawler has found", ui.Shown.Single())
             ui.ClickItem(ui.Form.projectslist, ui.Item(ui.Form.projectslist, "project1"))
             Assert.Equal({site.Root & "old.html"}, ui.Urls())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Readies the crawler as Start does, InitValues then ParseRunner, but with no worker left
+    ''' running, so that each test hands UriParser its own addresses.
+    ''' </summary>
+    Private Shared Sub Ready(ByVal ui As Ui, ByVal site As TestSite, ByVal sameDomain As Boolean)
+        ui.Seed(Sub(s)
+                    s.domainname = site.Root
+                    s.samedoaminurl = sameDomain
+                End Sub)
+        ui.Form.InitValues()
+        Thread.Sleep(500)
+        ui.Form.ParseRunner()
+    End Sub
+
+    ''' <summary>
+    ''' Parses these addresses one after another on a thread named after the first worker row, as
+    ''' ThreadRunner does, keeping one request between them.
+    ''' </summary>
+    Private Shared Sub Parse(ByVal ui As Ui, ByVal ParamArray urls As String())
+        Dim request As MyWebRequest = Nothing
+        Dim worker As New Thread(Sub()
+                                     For Each url As String In urls
+                                         ui.Form.UriParser(New MyUri(url), request)
+                                     Next
+                                 End Sub) With {.Name = "0"}
+        worker.Start()
+        worker.Join()
+    End Sub
+
+    Private Shared Function Errors(ByVal ui As Ui) As String()
+        Return ui.Form.ErrorslistView.Items.Cast(Of ListViewItem)().Select(Function(e) e.SubItems(1).Text & " " & e.SubItems(2).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ANon2xxAnswerIsLoggedAndNotParsed()
+        Using site As New TestSite(), ui As New Ui()
+            Ready(ui, site, True)
+            Parse(ui, site.Root & "missing.html")
+
+            Assert.Equal({site.Root & "missing.html HTTP/1.1 404 Not Found"}, Errors(ui))
+            Assert.DoesNotContain("from404", ui.Form.outBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AKeptAliveAnswerEndsAtItsContentLength()
+        Using site As New TestSite(), ui As New Ui()
+            Serve(site)
+            Ready(ui, site, True)
+            Dim watch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+            Parse(ui, site.Root & "page1.html", site.Root & "page2.html")
+
+            Assert.InRange(watch.Elapsed.TotalSeconds, 0, 10)
+            Assert.Empty(Errors(ui))
+            Assert.Equal(1, site.Connections)
+            Dim host As String = Path.Combine(Ui.Project("project1"), "127.0.0.1")
+            Assert.Equal(site.Pages("/page1.html"), File.ReadAllText(Path.Combine(host, "page1.html")))
+            Assert.Equal(site.Pages("/page2.html"), File.ReadAllText(Path.Combine(host, "page2.html")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LinksToOtherHostsStayOutWhileSameDomainIsOn()
+        Using site As New TestSite(), ui As New Ui()
+            Dim other As String = site.Root.Replace("127.0.0.1", "localhost") & "other.html"
+            site.Pages("/") = "<a href=""/in.html"">in</a> <a href=""" & other & """>out</a>"
+            Ready(ui, site, True)
+            Parse(ui, site.Root)
+            Assert.Contains(site.Root & "in.html", ui.Form.outBox.Text)
+            Assert.DoesNotContain(other, ui.Form.outBox.Text)
+
+            Ready(ui, site, False)
+            Parse(ui, site.Root)
+            Assert.Contains(other, ui.Form.outBox.Text)
         End Using
     End Sub
 
