@@ -13,8 +13,9 @@ Public Class CrawlTests
 
     ''' <summary>
     ''' Presses Start on the Crawle tab and pumps the window until it has shown count message
-    ''' boxes. Then it lets the crawler's threads, which write into the window, run out before
-    ''' the window is closed.
+    ''' boxes. The crawler's threads write into the window, and Mono's Windows Forms then paints
+    ''' on them too, which can crash it: so the window stays hidden while they run, and they are
+    ''' given time to run out before it is closed.
     ''' </summary>
     Private Shared Sub Crawl(ByVal ui As Ui, ByVal count As Integer, Optional ByVal duringCrawl As Action = Nothing)
         ui.Form.MainTab.SelectedTab = ui.Form.CrawleTab
