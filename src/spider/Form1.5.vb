@@ -69,19 +69,20 @@ Namespace spider
                 setObj.urlsFound = uricount - 1
             End If
 
-            If openFolder(ndxname) = True Then
-                setObj.fullpath = projectsPath & ndxname & "\"
-                Saver.Save(setObj, projectsPath & ndxname & "\" & ndxname & ".bin")
-            End If
+            ' A folder removed from disk is made again by openFolder, and these settings then
+            ' replace the defaults it wrote.
+            openFolder(ndxname)
+            setObj.fullpath = projectsPath & ndxname & "\"
+            Saver.Save(setObj, projectsPath & ndxname & "\" & ndxname & ".bin")
             If projectName.Text.Trim <> "" Then
                 ndxname = projectName.Text.Trim
             Else
                 ndxname = projectslist.SelectedItems(0).Text.Trim
             End If
-            ' The project is renamed when the name box differs from the selected item. Settings
-            ' are saved under the old name first, then the folder is moved and its .bin renamed,
-            ' and fullpath is rewritten to the new location.
-            If projectslist.SelectedItems(0).Text.Trim <> projectName.Text.Trim Then
+            ' The project is renamed when the name box holds a name other than the selected one.
+            ' Settings are saved under the old name first, then the folder is moved and its .bin
+            ' renamed, and fullpath is rewritten to the new location.
+            If projectslist.SelectedItems(0).Text.Trim <> ndxname Then
                 Dim filename1 As String = projectsPath & ndxname & "\" & ndxname & ".bin"
 
                 Dim fProjectName As String = projectslist.SelectedItems(0).Text.Trim
@@ -156,6 +157,8 @@ Namespace spider
 
                     deleteproject(True)
                 End If
+                MainTab.Enabled = True
+                If frm.Visible = True Then frm.Close()
                 Return
             End If
             settings = CType(Saver.Read(filename), Settings)

@@ -78,6 +78,19 @@ Public Class ProjectsTests
     End Sub
 
     <Fact>
+    Public Sub SaveRecreatesARemovedFolderWithTheEnteredSettings()
+        Using ui As New Ui()
+            Directory.Delete(Ui.Project("project1"), True)
+            ui.Form.domainname.Text = "http://127.0.0.1:8080/"
+            ui.ClickOn(ui.Form.SettingsTab, ui.Form.ButSave)
+
+            Assert.Equal({"Project sucessfuly saved."}, ui.Shown)
+            Assert.Equal("http://127.0.0.1:8080/", Bin("project1").domainname)
+            Assert.Equal("http://127.0.0.1:8080/", ui.Form.domainname.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FileSaveProjectAndChangingTabAfterAnEditSaveToo()
         Using ui As New Ui()
             ui.Form.footer.Text = "From the menu"
@@ -133,6 +146,26 @@ Public Class ProjectsTests
             ui.Form.ButDelProj.PerformClick()
             Assert.False(Directory.Exists(Ui.Project("project2")))
             Assert.Equal({"project1"}, ui.Form.projectslist.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text.Trim()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AProjectWithoutItsBinFileIsKeptOnNoAndRemovedOnYes()
+        Using ui As New Ui()
+            ui.Form.ButNewProj.PerformClick()
+            File.Delete(Path.Combine(Ui.Project("project2"), "project2.bin"))
+            ui.Answer("No")
+            ui.ClickItem(ui.Form.projectslist, ui.Item(ui.Form.projectslist, "project2"))
+
+            Assert.Equal({"This file data is missing. Do you want to remove it?"}, ui.Shown)
+            Assert.True(Directory.Exists(Ui.Project("project2")))
+            Assert.True(ui.Form.MainTab.Enabled)
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) TypeOf f Is loading AndAlso f.Visible)
+
+            ui.Answer("Yes")
+            ui.ClickItem(ui.Form.projectslist, ui.Item(ui.Form.projectslist, "project2"))
+            Assert.False(Directory.Exists(Ui.Project("project2")))
+            Assert.True(ui.Form.MainTab.Enabled)
         End Using
     End Sub
 
