@@ -801,7 +801,7 @@ Namespace spider
                 Dim z As Int32
                 ' The save prompt sits in Finally so it appears even when stopping a thread
                 ' throws. SetSettings then consumes URLScollection.
-                If MsgBox(settings.domainname.Trim() & " Project has " & settings.urlsFound.ToString & " urls, The Crawler has found " & _
+                If MsgBox(settings.domainname.Trim() & " Project has " & (settings.urlsFound + 1).ToString & " urls, The Crawler has found " & _
                            URLScollection.Count.ToString() & " urls. Do you want to save the new results?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     z = projectslist.SelectedItems(0).Index
                     SetSettings(False)

@@ -30,12 +30,14 @@ Partial Public Class Form1
                 UriName = getfolder(uriCrawler.AbsoluteUri)
                 ' Each folder is queued only once, flagged exclude and queued without the
                 ' repetition check. It is crawled, but LogUrl never lists it.
-                If Not FOLDERScollection.Contains(UriName) Then
-                    FOLDERScollection.Enqueue(UriName)
-                    Dim mdu As New MyUri(UriName)
-                    mdu.exclude = True
-                    UriEnqueue(mdu, False)
-                End If
+                SyncLock FOLDERScollection
+                    If Not FOLDERScollection.Contains(UriName) Then
+                        FOLDERScollection.Enqueue(UriName)
+                        Dim mdu As New MyUri(UriName)
+                        mdu.exclude = True
+                        UriEnqueue(mdu, False)
+                    End If
+                End SyncLock
                 If SleepConnectTime > 0 Then
                     System.Threading.Thread.Sleep(SleepConnectTime * 1000)
                 End If
@@ -227,6 +229,7 @@ Partial Public Class Form1
 
                 strMsg &= "Redirected to: " & Response.ResponseUri.ToString & vbCrLf
 
+                Response.Close()
                 request = Nothing
                 Return
             End If
@@ -274,7 +277,7 @@ Partial Public Class Form1
 
             Dim ContentRead As Integer = 0
             Dim excludestr As String = settings.dontdownloadtype.Trim
-            Dim dontdownload As String() = excludestr.Split(",")
+            Dim dontdownload As String() = excludestr.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
             Dim downloadFile As Boolean
             ' When dontdownload is False, the dontdownloadtype extensions stop the read entirely.
             ' When it is True, everything is read and parsed, but nothing is written (see the
@@ -303,62 +306,65 @@ Partial Public Class Form1
             item.SubItems.Item(2).Text = "Downloading"
             item.ForeColor = Color.Blue
 
-            Dim reqL As Integer
+            ' The file is closed even when a receive fails or times out.
+            Try
+                Dim reqL As Integer
 
-            Dim bArr As Byte()
-            ' ReDim with 10240 gives 10241 elements; each Receive asks for at most 10240.
-            ReDim bArr(10240)
-
-            reqL = Response.socket.Receive(bArr, 0, 10240 - 0, System.Net.Sockets.SocketFlags.None)
-
-            ' Ends when the peer closes (Receive returns 0), on stop, or, for keep-alive, once
-            ' ContentLength bytes have arrived.
-            While reqL > 0
-                If ThreadsRunning = False Then
-                    Exit While
-                End If
-                If downloadFile = False Then
-                    Exit While
-                End If
-
-                itisAlive = True
-
-                ContentRead += reqL
-                If settings.dontdownload = False Then
-                    writer.Write(bArr, 0, reqL)
-                End If
-
-                If parseable Then
-                    ' ASCII decoding turns bytes above 127 into '?', which is enough for the link
-                    ' regex.
-                    parsedSource &= System.Text.Encoding.ASCII.GetString(bArr, 0, reqL)
-                End If
-
-                item.SubItems.Item(3).Text = ContentRead.ToString()
-
-                If Response.ContentLength > 0 Then
-
-                    ' With ContentLength 20000 and 5000 bytes read, this gives 100 - 75 = 25.
-                    Dim percent As Double = 100.0 - CDbl((Response.ContentLength - ContentRead) * 100 / Response.ContentLength)
-                    percent = Math.Round(percent, 2)
-                    item.SubItems.Item(4).Text = percent.ToString()
-                Else
-                    item.SubItems.Item(4).Text = "100"
-                End If
-
-                ' A keep-alive connection does not close after the body, so without this check
-                ' Receive would wait for more data.
-                If Response.KeepAlive AndAlso (ContentRead >= Response.ContentLength) AndAlso Response.ContentLength > 0 Then
-                    Exit While
-                End If
+                Dim bArr As Byte()
+                ' ReDim with 10240 gives 10241 elements; each Receive asks for at most 10240.
+                ReDim bArr(10240)
 
                 reqL = Response.socket.Receive(bArr, 0, 10240 - 0, System.Net.Sockets.SocketFlags.None)
-            End While
 
-            writer.Close()
+                ' Ends when the peer closes (Receive returns 0), on stop, or, for keep-alive, once
+                ' ContentLength bytes have arrived.
+                While reqL > 0
+                    If ThreadsRunning = False Then
+                        Exit While
+                    End If
+                    If downloadFile = False Then
+                        Exit While
+                    End If
 
-            ' free file handle
-            outStream.Close()
+                    itisAlive = True
+
+                    ContentRead += reqL
+                    If settings.dontdownload = False Then
+                        writer.Write(bArr, 0, reqL)
+                    End If
+
+                    If parseable Then
+                        ' ASCII decoding turns bytes above 127 into '?', which is enough for the link
+                        ' regex.
+                        parsedSource &= System.Text.Encoding.ASCII.GetString(bArr, 0, reqL)
+                    End If
+
+                    item.SubItems.Item(3).Text = ContentRead.ToString()
+
+                    If Response.ContentLength > 0 Then
+
+                        ' With ContentLength 20000 and 5000 bytes read, this gives 100 - 75 = 25.
+                        Dim percent As Double = 100.0 - CDbl((Response.ContentLength - ContentRead) * 100 / Response.ContentLength)
+                        percent = Math.Round(percent, 2)
+                        item.SubItems.Item(4).Text = percent.ToString()
+                    Else
+                        item.SubItems.Item(4).Text = "100"
+                    End If
+
+                    ' A keep-alive connection does not close after the body, so without this check
+                    ' Receive would wait for more data.
+                    If Response.KeepAlive AndAlso (ContentRead >= Response.ContentLength) AndAlso Response.ContentLength > 0 Then
+                        Exit While
+                    End If
+
+                    reqL = Response.socket.Receive(bArr, 0, 10240 - 0, System.Net.Sockets.SocketFlags.None)
+                End While
+            Finally
+                writer.Close()
+
+                ' free file handle
+                outStream.Close()
+            End Try
 
             ' The open response stays with the ByRef request so this thread's next UriParser call
             ' can reuse it.
@@ -373,11 +379,13 @@ Partial Public Class Form1
 
             strMsg &= ContentRead.ToString() & " bytes, downloaded to """ & FileName & """" & vbCrLf
 
-            Dim intTmp As Integer = FileCount
-            Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
-            FileCount = intTmp
-            Math.Min(localCount, FileCount - 1)
-            ByteCount += ContentRead
+            SyncLock statusBarPanelFiles
+                Dim intTmp As Integer = FileCount
+                Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
+                FileCount = intTmp
+                Math.Min(localCount, FileCount - 1)
+                ByteCount += ContentRead
+            End SyncLock
 
             If ThreadsRunning And parseable Then
                 strMsg &= vbCrLf & "Parsing page ..." & vbCrLf
@@ -549,10 +557,12 @@ Partial Public Class Form1
             Monitor.Exit(ErrorslistView)
         End Try
 
-        Dim intTmp As Integer = ErrCount
-        Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
-        ErrCount = intTmp
-        Math.Min(localCount, ErrCount - 1)
+        SyncLock statusBarPanelErrors
+            Dim intTmp As Integer = ErrCount
+            Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
+            ErrCount = intTmp
+            Math.Min(localCount, ErrCount - 1)
+        End SyncLock
     End Sub
 
     ''' <summary>

@@ -22,10 +22,10 @@ Public Class Settings
     Public header As String = "Home Page"
     Public footer As String = "Home Page"
     ''' <summary>
-    ''' Upper bound 1000000 gives 1,000,001 slots. Only the first urlsFound entries are in use, and
+    ''' Upper bound 1000000 gives 1,000,001 slots. Entries up to index urlsFound are in use, and
     ''' the whole array is serialized.
     ''' </summary>
     Public urls(1000000) As String
-    Public urlsFound As Integer = 0
+    Public urlsFound As Integer = -1
 End Class
 End Namespace

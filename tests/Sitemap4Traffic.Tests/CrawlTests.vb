@@ -38,7 +38,7 @@ Public Class CrawlTests
             ui.Answer("Yes", "OK")
             Crawl(ui, 2)
 
-            Assert.StartsWith(site.Root & " Project has -1 urls, The Crawler has found 4 urls.", ui.Shown(0))
+            Assert.StartsWith(site.Root & " Project has 0 urls, The Crawler has found 4 urls.", ui.Shown(0))
             Dim host As String = Path.Combine(Ui.Project("project1"), "127.0.0.1")
             Assert.Equal(site.Pages("/"), File.ReadAllText(Path.Combine(host, "default.html")))
             Assert.Equal(site.Pages("/page1.html"), File.ReadAllText(Path.Combine(host, "page1.html")))
@@ -69,10 +69,11 @@ Public Class CrawlTests
     ''' Readies the crawler as Start does, InitValues then ParseRunner, but with no worker left
     ''' running, so that each test hands UriParser its own addresses.
     ''' </summary>
-    Private Shared Sub Ready(ByVal ui As Ui, ByVal site As TestSite, ByVal sameDomain As Boolean)
+    Private Shared Sub Ready(ByVal ui As Ui, ByVal site As TestSite, ByVal sameDomain As Boolean, Optional ByVal dontDownloadType As String = "zip,rar,exe")
         ui.Seed(Sub(s)
                     s.domainname = site.Root
                     s.samedoaminurl = sameDomain
+                    s.dontdownloadtype = dontDownloadType
                 End Sub)
         ui.Form.InitValues()
         Thread.Sleep(500)
@@ -139,6 +140,23 @@ Public Class CrawlTests
             Ready(ui, site, False)
             Parse(ui, site.Root)
             Assert.Contains(other, ui.Form.outBox.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheDontDownloadTypesAreNotReadAndAnEmptyListReadsEverything()
+        Using site As New TestSite(), ui As New Ui()
+            Serve(site)
+            site.Pages("/files.zip") = "<a href=""/inzip.html"">z</a>"
+            Dim host As String = Path.Combine(Ui.Project("project1"), "127.0.0.1")
+            Ready(ui, site, True)
+            Parse(ui, site.Root & "files.zip")
+            Assert.Equal("", File.ReadAllText(Path.Combine(host, "files.zip")))
+
+            Ready(ui, site, True, "")
+            Parse(ui, site.Root)
+            Assert.Equal(site.Pages("/"), File.ReadAllText(Path.Combine(host, "default.html")))
+            Assert.Contains(site.Root & "page1.html", ui.Form.outBox.Text)
         End Using
     End Sub
 
