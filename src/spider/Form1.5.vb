@@ -496,8 +496,10 @@ Namespace spider
                     statusBarPanelCPU.Text = "CPU usage " & nCPUUsage.ToString & "%"
                     ' Value/10 is rounded by CInt, so 0 to 100 selects images 0 to 10; 45 gives 4
                     ' and 55 gives 6. An index outside the image list is swallowed by the Catch,
-                    ' leaving the previous icon while the text is still updated.
-                    Dim validIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(CType(Me.imageListPercentage.Images(CInt(Value / 10)), System.Drawing.Bitmap).GetHicon)
+                    ' leaving the previous icon while the text is still updated. Each icon is made once,
+                    ' because the handle that GetHicon makes is never released.
+                    If cpuIcons(CInt(Value / 10)) Is Nothing Then cpuIcons(CInt(Value / 10)) = System.Drawing.Icon.FromHandle(CType(Me.imageListPercentage.Images(CInt(Value / 10)), System.Drawing.Bitmap).GetHicon)
+                    Dim validIcon As System.Drawing.Icon = cpuIcons(CInt(Value / 10))
                     statusBarPanelCPU.Icon = validIcon
                 Catch ex As Exception
 

@@ -241,6 +241,7 @@ Partial Public Class Form1
     Dim nURLCount As Integer
     Dim nFreeMemory As Single
     Dim nCPUUsage As Integer
+    Dim cpuIcons(10) As System.Drawing.Icon
     Dim strDownloadfolder As String
     Dim nFileCount As Integer
     ''' <summary>
