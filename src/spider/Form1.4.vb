@@ -348,8 +348,8 @@ Partial Public Class Form1
         '
         'Panel8
         '
-        Me.Panel8.Controls.Add(Me.header)
         Me.Panel8.Controls.Add(Me.footer)
+        Me.Panel8.Controls.Add(Me.header)
         Me.Panel8.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel8.Location = New System.Drawing.Point(3, 417)
         Me.Panel8.Name = "Panel8"
@@ -359,7 +359,7 @@ Partial Public Class Form1
         'header
         '
         Me.header.Dock = System.Windows.Forms.DockStyle.Left
-        Me.header.Location = New System.Drawing.Point(230, 0)
+        Me.header.Location = New System.Drawing.Point(0, 0)
         Me.header.Name = "header"
         Me.header.Size = New System.Drawing.Size(220, 20)
         Me.header.TabIndex = 9
@@ -368,7 +368,7 @@ Partial Public Class Form1
         'footer
         '
         Me.footer.Dock = System.Windows.Forms.DockStyle.Left
-        Me.footer.Location = New System.Drawing.Point(0, 0)
+        Me.footer.Location = New System.Drawing.Point(220, 0)
         Me.footer.Name = "footer"
         Me.footer.Size = New System.Drawing.Size(230, 20)
         Me.footer.TabIndex = 11

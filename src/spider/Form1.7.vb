@@ -147,7 +147,7 @@ Partial Public Class Form1
 
         Dim path As String
         path = u.AbsolutePath
-        path = path.Replace(u.Scheme, "")
+        path = path.Replace(u.Scheme & "://", "")
 
         path = path.Replace("://", "")
         path = path.Replace("/", "\")
@@ -449,7 +449,7 @@ Partial Public Class Form1
             mys.Close()
             mfs.Close()
         Catch ex As Exception
-
+            MsgBox("Couldn't Save File " & fname)
         End Try
 
 
@@ -470,7 +470,7 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-
+            MsgBox("Couldn't Create Sitemaps Folder!")
         End Try
     End Sub
     Public Sub creategooglesitemapfolder()
