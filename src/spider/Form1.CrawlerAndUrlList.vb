@@ -314,7 +314,7 @@ Partial Public Class Form1
                 ' ReDim with 10240 gives 10241 elements; each Receive asks for at most 10240.
                 ReDim bArr(10240)
 
-                reqL = Response.socket.Receive(bArr, 0, 10240 - 0, System.Net.Sockets.SocketFlags.None)
+                reqL = Response.socket.Receive(bArr, 0, 10240, System.Net.Sockets.SocketFlags.None)
 
                 ' Ends when the peer closes (Receive returns 0), on stop, or, for keep-alive, once
                 ' ContentLength bytes have arrived.
@@ -357,7 +357,7 @@ Partial Public Class Form1
                         Exit While
                     End If
 
-                    reqL = Response.socket.Receive(bArr, 0, 10240 - 0, System.Net.Sockets.SocketFlags.None)
+                    reqL = Response.socket.Receive(bArr, 0, 10240, System.Net.Sockets.SocketFlags.None)
                 End While
             Finally
                 writer.Close()
@@ -380,10 +380,7 @@ Partial Public Class Form1
             strMsg &= ContentRead.ToString() & " bytes, downloaded to """ & FileName & """" & vbCrLf
 
             SyncLock statusBarPanelFiles
-                Dim intTmp As Integer = FileCount
-                Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
-                FileCount = intTmp
-                Math.Min(localCount, FileCount - 1)
+                FileCount += 1
                 ByteCount += ContentRead
             End SyncLock
 
@@ -558,10 +555,7 @@ Partial Public Class Form1
         End Try
 
         SyncLock statusBarPanelErrors
-            Dim intTmp As Integer = ErrCount
-            Dim localCount As Integer = System.Threading.Interlocked.Increment(intTmp)
-            ErrCount = intTmp
-            Math.Min(localCount, ErrCount - 1)
+            ErrCount += 1
         End SyncLock
     End Sub
 
@@ -602,8 +596,8 @@ Partial Public Class Form1
             Case "2"
                 ' Each click advances the image. Crawling starts only when it reaches 4, and the
                 ' image is then reset to 2.
-                e.Button.ImageIndex = CInt(e.Button.ImageIndex) + 1
-                If CInt(e.Button.ImageIndex) >= 4 Then
+                e.Button.ImageIndex += 1
+                If e.Button.ImageIndex >= 4 Then
 
                     AddHandler MainTab.MouseDown, AddressOf Form_MouseDown
 

@@ -551,13 +551,13 @@ Namespace spider
                             ' A row is added only when none exists yet for this slot, so restarts
                             ' reuse the existing rows.
                             If nCount = ProcessListView.Items.Count Then
-                                Dim lsvi As ListViewItem = DirectCast(ProcessListView.Items.Add((nCount + 1).ToString, 0), ListViewItem)
+                                Dim lsvi As ListViewItem = ProcessListView.Items.Add((nCount + 1).ToString, 0)
                                 Dim subitem() As String = {"", "", "0", "0"}
                                 lsvi.SubItems.AddRange(subitem)
                             End If
                         End If
                         ' Increment counter
-                        Math.Min(Interlocked.Increment(nCount), nCount - 1)
+                        nCount += 1
                     End While
 
                     ' The stored count changes only if every thread started, because an exception
@@ -782,7 +782,7 @@ Namespace spider
                                 Dim t As Thread = threadsRun(nCount)
                                 Dim ndx As Integer = CInt(t.Name)
                                 If ndx < ProcessListView.Items.Count Then
-                                    Dim lvt As ListViewItem = DirectCast(ProcessListView.Items(ndx), ListViewItem)
+                                    Dim lvt As ListViewItem = ProcessListView.Items(ndx)
                                     lvt.SubItems.Item(2).Text = "Stopped"
                                 End If
                                 If t.ThreadState = ThreadState.Suspended Then
@@ -794,7 +794,7 @@ Namespace spider
                     Catch ex As System.Exception
 
                     End Try
-                    Math.Min(Interlocked.Increment(nCount), nCount - 1)
+                    nCount += 1
                 End While
 
             Catch ex As System.Exception

@@ -438,7 +438,7 @@ Partial Public Class Form1
         Try
             encoding = System.Text.Encoding.GetEncoding(CInt(settings.encodeing.Trim.Split("=")(0).Trim))
             If coding <> "" Then
-                encoding = System.Text.Encoding.GetEncoding(CStr(coding))
+                encoding = System.Text.Encoding.GetEncoding(coding)
             End If
             mfs = New FileStream(fname, FileMode.Create, FileAccess.Write)
 
