@@ -639,13 +639,13 @@ Namespace spider
                 If dwretval Then
                     ' The bits are tested in order: 2 for LAN, 1 for modem, 4 for proxy. If none
                     ' is set, the string starts with the IP part only.
-                    If dwflags And 2 Then
+                    If dwflags And Flags.INTERNET_CONNECTION_LAN Then
                         'RAS over LAN
                         strReturnString = "LAN connection"
-                    ElseIf dwflags And 1 Then
+                    ElseIf dwflags And Flags.INTERNET_CONNECTION_MODEM Then
                         'RAS over modem
                         strReturnString = "Modem connection"
-                    ElseIf dwflags And 4 Then
+                    ElseIf dwflags And Flags.INTERNET_CONNECTION_PROXY Then
                         'Proxy connection
                         strReturnString = "Proxy connection"
                     End If
@@ -672,7 +672,7 @@ Namespace spider
                         End If
                     End If
                 End If
-                If (dwState And 2) = 2 OrElse (dwState And 4) = 4 Then
+                If (dwState And Flags.INTERNET_CONNECTION_LAN) = Flags.INTERNET_CONNECTION_LAN OrElse (dwState And Flags.INTERNET_CONNECTION_PROXY) = Flags.INTERNET_CONNECTION_PROXY Then
                     nFirstTimeCheckConnection = 0
                 End If
             Catch
