@@ -51,10 +51,10 @@ Partial Public Class Form1
 
         Try
             Monitor.Enter(ProcessListView)
-            Dim ee As ListViewItem = ProcessListView.Items.Item(CInt(Thread.CurrentThread.Name))
+            Dim item As ListViewItem = ProcessListView.Items.Item(CInt(Thread.CurrentThread.Name))
             ' Only a stop request shows "Stopped". A thread that leaves because ThreadsCount
             ' dropped leaves its row as it was.
-            If Not ThreadsRunning Then ee.SubItems.Item(2).Text = "Stopped"
+            If Not ThreadsRunning Then item.SubItems.Item(2).Text = "Stopped"
         Catch ex As Exception
         Finally
             Monitor.Exit(ProcessListView)

@@ -633,7 +633,7 @@ Namespace spider
             Dim dwflags As Long
             Dim strReturnString As String = ""
             Dim dwretval As Integer
-            Dim z As System.Net.IPHostEntry
+            Dim hostEntry As System.Net.IPHostEntry
             Try
                 dwretval = InternetGetConnectedState(dwflags, 0)
                 If dwretval Then
@@ -652,8 +652,8 @@ Namespace spider
                 Else
                     Return "You are currently not connected to the internet"
                 End If
-                z = System.Net.Dns.Resolve(System.Net.Dns.GetHostName)
-                strReturnString += ",  Machine IP: " + z.AddressList.GetValue(0).ToString
+                hostEntry = System.Net.Dns.Resolve(System.Net.Dns.GetHostName)
+                strReturnString += ",  Machine IP: " + hostEntry.AddressList.GetValue(0).ToString
             Catch ex As System.Exception
 
             End Try
@@ -700,15 +700,15 @@ Namespace spider
                     excludepath.Enqueue(excludedpathcoll)
                 Else
                     Dim ExcludedPath As Array = excludedpathcoll.Split(New [Char]() {Char.Parse(",")})
-                    Dim incoredpath As String
-                    For Each incoredpath In ExcludedPath
+                    Dim ignoredpath As String
+                    For Each ignoredpath In ExcludedPath
 
-                        incoredpath = incoredpath.Replace("//", "@")
-                        incoredpath = incoredpath + "/"
-                        incoredpath = incoredpath.Replace("//", "/")
-                        incoredpath = incoredpath.Replace("@", "//")
-                        excludepath.Enqueue(incoredpath)
-                    Next incoredpath
+                        ignoredpath = ignoredpath.Replace("//", "@")
+                        ignoredpath = ignoredpath + "/"
+                        ignoredpath = ignoredpath.Replace("//", "/")
+                        ignoredpath = ignoredpath.Replace("@", "//")
+                        excludepath.Enqueue(ignoredpath)
+                    Next ignoredpath
 
                 End If
             End If
@@ -800,14 +800,14 @@ Namespace spider
             Catch ex As System.Exception
             Finally
                 Monitor.Exit(ProcessListView)  ' <- Remember to release the monitor
-                Dim z As Int32
+                Dim projectindex As Int32
                 ' The save prompt sits in Finally so it appears even when stopping a thread
                 ' throws. SetSettings then consumes URLScollection.
                 If MsgBox(settings.domainname.Trim() & " Project has " & (settings.urlsFound + 1).ToString & " urls, The Crawler has found " & _
                            URLScollection.Count.ToString() & " urls. Do you want to save the new results?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                    z = projectslist.SelectedItems(0).Index
+                    projectindex = projectslist.SelectedItems(0).Index
                     SetSettings(False)
-                    Loadproject(z)
+                    Loadproject(projectindex)
                 End If
             End Try
 

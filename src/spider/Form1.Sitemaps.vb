@@ -24,10 +24,10 @@ Partial Public Class Form1
 
     Public Sub createsitemaps()
 
-        Dim hostext As String
-        hostext = settings.urlext.Trim
+        Dim urlextlist As String
+        urlextlist = settings.urlext.Trim
 
-        Dim hostarray() As String = hostext.Split(",")
+        Dim urlextarray() As String = urlextlist.Split(",")
 
         Dim host As String
         host = settings.domainname.Trim
@@ -40,10 +40,10 @@ Partial Public Class Form1
 
         Dim linkpagesplited As Integer
 
-        Dim MHost As String
+        Dim pageurl As String
 
         Dim mydots() As String
-        Dim mhostI As ListViewItem
+        Dim pageitem As ListViewItem
         Dim uri As MyUri
         linkpagesplited = 0
         Dim sitenumber As Integer
@@ -65,7 +65,7 @@ Partial Public Class Form1
             link = l.SubItems(1).Text.Trim
             Dim mmydots() As String = link.Split(".")
             extension = mmydots(mmydots.Length - 1)
-            If Array.IndexOf(hostarray, extension) <> -1 Then
+            If Array.IndexOf(urlextarray, extension) <> -1 Then
                 linkpagesplited = linkpagesplited + 1
             End If
 
@@ -90,16 +90,16 @@ Partial Public Class Form1
             j = 1
             While (j <= linksNo)
 
-                mhostI = urlsListView.Items(i)
-                MHost = mhostI.SubItems(1).Text.Trim
+                pageitem = urlsListView.Items(i)
+                pageurl = pageitem.SubItems(1).Text.Trim
 
-                uri = New MyUri(MHost)
-                mydots = MHost.Split(".")
+                uri = New MyUri(pageurl)
+                mydots = pageurl.Split(".")
 
                 extension = mydots(mydots.Length - 1)
                 'if the extension == file
-                If Array.IndexOf(hostarray, extension) <> -1 Then
-                    mtext = mtext + createbody(j.ToString, getTitle(uri), MHost)
+                If Array.IndexOf(urlextarray, extension) <> -1 Then
+                    mtext = mtext + createbody(j.ToString, getTitle(uri), pageurl)
                     j = j + 1
 
                 End If
