@@ -496,10 +496,11 @@ Namespace spider
                     statusBarPanelCPU.Text = "CPU usage " & nCPUUsage.ToString & "%"
                     ' Value/10 is rounded by CInt, so 0 to 100 selects images 0 to 10; 45 gives 4
                     ' and 55 gives 6. An index outside the image list is swallowed by the Catch,
-                    ' leaving the previous icon while the text is still updated. Each icon is made once,
-                    ' because the handle that GetHicon makes is never released.
-                    If cpuIcons(CInt(Value / 10)) Is Nothing Then cpuIcons(CInt(Value / 10)) = System.Drawing.Icon.FromHandle(CType(Me.imageListPercentage.Images(CInt(Value / 10)), System.Drawing.Bitmap).GetHicon)
-                    Dim validIcon As System.Drawing.Icon = cpuIcons(CInt(Value / 10))
+                    ' leaving the previous icon while the text is still updated. Each icon is made
+                    ' once, because the handle that GetHicon makes is never released.
+                    Dim iconIndex As Integer = CInt(Value / 10)
+                    If cpuIcons(iconIndex) Is Nothing Then cpuIcons(iconIndex) = System.Drawing.Icon.FromHandle(CType(Me.imageListPercentage.Images(iconIndex), System.Drawing.Bitmap).GetHicon)
+                    Dim validIcon As System.Drawing.Icon = cpuIcons(iconIndex)
                     statusBarPanelCPU.Icon = validIcon
                 Catch ex As Exception
 
